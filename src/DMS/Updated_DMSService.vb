@@ -1,0 +1,6 @@
+Imports System.Web.Services.Protocols
+Imports System.Xml.Serialization
+
+Namespace DMS
+
+End Namespace

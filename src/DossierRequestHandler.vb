@@ -1,0 +1,6 @@
+''' <summary>
+''' Represents the Dossier request handler.
+''' </summary>
+Public Class DossierRequestHandler
+
+End Class
