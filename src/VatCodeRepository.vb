@@ -31,7 +31,7 @@ Public Class VatCodeRepository  'non necessita di interfaccia : ci lavoro in un'
                                 {
                                         .Id = reader.GetValue(Of Integer)(VatCode.GetDatabaseFieldName(NameOf(VatCode.Id)), 0),
                                         .VatPerc = reader.GetValue(Of Double)(VatCode.GetDatabaseFieldName(NameOf(VatCode.VatPerc)), 0),
-                                        .ag = reader.GetValue(Of Double)(VatCode.GetDatabaseFieldName("VatCode"), 0)
+                                        .VatCode = reader.GetValue(Of Double)(VatCode.GetDatabaseFieldName("VatCode"), 0)
                                 }
                             result = vCode
                         End While
@@ -77,7 +77,7 @@ Public Class VatCodeRepository  'non necessita di interfaccia : ci lavoro in un'
                         ' the new row without a second query.
                         result = New VatCode With {
                            .Id = codeMax,
-                           .ag = vatValue,
+                           .VatCode = vatValue,
                            .VatPerc = vatValue,
                            .Description = description
                         }
