@@ -47,3 +47,35 @@ Public Class FunzioniTests
     End Sub
 
 End Class
+
+Public Class ParametriTests
+
+    <Fact>
+    Public Sub ParameterIsReadBackWhateverTheCaseOfItsNames()
+        Dim folder = Installation.Initialized()
+        Funzioni.ScriviParametro("wcdmswebcar", "ProxyIp", "^10.0.0.1")
+        Funzioni.ScriviParametro("WCDMSWEBCAR", "ProxyUser", "mario")
+        Funzioni.ScriviParametro("WCDMSWEBCAR", "ProxyUser", "luigi")
+        Assert.Equal("10.0.0.1", Funzioni.LeggiParametro("WCDMSWEBCAR", "proxyip"))
+        Assert.Equal("luigi", Funzioni.LeggiParametro("WcDmsWebcar", "PROXYUSER"))
+        Assert.Equal("nessuno", Funzioni.LeggiParametro("WCDMSWEBCAR", "ProxyDomain", "nessuno"))
+        Assert.DoesNotContain("luigi", File.ReadAllText(folder & "/Archivi/parametri.cfg"))
+    End Sub
+
+    <Fact>
+    Public Sub IniKeysIgnoreCaseAndMissingOnesGiveTheDefault()
+        Dim ini = Path.GetTempFileName()
+        Assert.True(Funzioni.IniWrite(ini, "PERCORSI", "Archivi", "C:\W\Archivi"))
+        Assert.True(Funzioni.IniWrite(ini, "Altro", "Chiave", "uno"))
+        Assert.True(Funzioni.IniWrite(ini, "percorsi", "ARCHIVI", "D:\W\Archivi"))
+        Assert.Equal("D:\W\Archivi", Funzioni.IniRead(ini, "Percorsi", "archivi"))
+        Assert.Equal("uno", Funzioni.IniRead(ini, "ALTRO", "chiave"))
+        Assert.Equal("vuoto", Funzioni.IniRead(ini, "PERCORSI", "Bandat", "vuoto"))
+        Assert.Equal("", Funzioni.IniRead(ini.Replace("/", "\") & ".manca", "PERCORSI", "Archivi"))
+        Dim ex = Assert.Throws(Of Exception)(Sub() Funzioni.IniRead(ini & ".manca", "PERCORSI", "Archivi", "", True))
+        Assert.StartsWith("Impossibile trovare il file", ex.Message)
+        Assert.True(Funzioni.IniWrite(ini, "PERCORSI", "Lungo", New String("x"c, 300)))
+        Assert.Equal(254, Funzioni.IniRead(ini, "PERCORSI", "Lungo").Length)
+    End Sub
+
+End Class
