@@ -1,4 +1,4 @@
-Imports System.Collections.ObjectModel
+﻿Imports System.Collections.ObjectModel
 
 Public Module Driver
 
@@ -71,6 +71,14 @@ Public Module Driver
         ' arguments are not processed.
         Try
             Execute(My.Application.CommandLineArgs)
+
+            ' Mostra il log dell'esecuzione; la console si chiude da sola dopo dieci secondi
+            Dim f As LogConsole = New LogConsole()
+            f.txtLog.Text = stringaLog
+            f.Button1.Visible = True
+            f.Timer1.Start()
+            f.ShowDialog()
+            f.Close()
         Catch ex As Exception
             Logga(ex.Message, LogType.Error)
             FineProgramma()
