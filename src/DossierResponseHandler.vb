@@ -64,7 +64,7 @@ Public Class DossierResponseHandler
         Dim wincarDossierRepository = New WincarDossierRepository(_archives_jet_OLEDB_DataSource, _tables_jet_OLEDB_DataSource, authorityRepository, badaFcaService, vatCodeRepository)
 
         'Controllo se il dossier è autorizzato
-        If Not DossierIsAuthorized(wincarDossierRepository, dos.Id) Then
+        If Not DossierIsAuthorized(wincarDossierRepository, wincarDossierRepository.GetDossierIdByEserviceId(dos.EServiceId)) Then
             'aggiornamento cliente
             Dim wincarCustomerRepository = New WincarCustomerRepository(_tables_jet_OLEDB_DataSource)
             ' This block only runs for dossiers that are not yet authorized, which are left
@@ -74,7 +74,7 @@ Public Class DossierResponseHandler
             Dim customerDto = wincarCustomerRepository.GetCustomerByEserviceId(dos.Cliente.EServiceId)
 
             'aggiornamento aliquote
-            Dim vat = vatCodeRepository.GetDefaulValues(vatCodes, dos.Cliente.Id)
+            Dim vat = vatCodeRepository.GetDefaulValues(vatCodes, customerDto.Id)
 
             'preparazione del dossier in ingresso
             PreparePayloadDossier(dos)

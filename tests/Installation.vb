@@ -39,3 +39,28 @@ Friend Module Installation
     End Function
 
 End Module
+
+''' <summary>The DMS stand-in (stubs/dms), started in this process on the port the settings name, on a fresh copy of its sample data.</summary>
+Friend Module DmsStandIn
+
+    Private listener As Net.HttpListener
+
+    Friend Function Start() As String
+        If listener IsNot Nothing Then listener.Close()
+        Dim data = Path.Combine(Path.GetTempPath(), "dms-" & Guid.NewGuid().ToString("N"))
+        Copy(Path.Combine(RepositoryRoot, "stubs", "dms", "sample"), data)
+        listener = Global.DmsStandIn.Program.Start(data, 2326)
+        Return data
+    End Function
+
+    Private Sub Copy(source As String, target As String)
+        Directory.CreateDirectory(target)
+        For Each f In Directory.GetFiles(source)
+            File.Copy(f, Path.Combine(target, Path.GetFileName(f)))
+        Next
+        For Each d In Directory.GetDirectories(source)
+            Copy(d, Path.Combine(target, Path.GetFileName(d)))
+        Next
+    End Sub
+
+End Module

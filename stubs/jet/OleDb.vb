@@ -108,7 +108,9 @@ Namespace Global.System.Data.OleDb
             Dim cmd = Connection.Sqlite.CreateCommand()
             cmd.CommandText = Translate(CommandText)
             For Each p In Parameters
-                cmd.Parameters.Add(New SqliteParameter() With {.Value = If(p.Value, DBNull.Value)})
+                ' Jet keeps True as -1.
+                Dim value = If(TypeOf p.Value Is Boolean, If(CBool(p.Value), -1, 0), If(p.Value, DBNull.Value))
+                cmd.Parameters.Add(New SqliteParameter() With {.Value = value})
             Next
             Return cmd
         End Function
