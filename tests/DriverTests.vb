@@ -90,4 +90,13 @@ Public Class DriverTests
         Assert.Contains("[Warn] -> Il cliente con codice 4 contiene le seguenti mancanze/omissioni:" & vbCrLf & "Contatto telefonico", log)
     End Sub
 
+    <Fact>
+    Public Sub HostDrivesTheChecksThroughIInitDriver()
+        Dim folder = Installation.Create()
+        Dim driver As IInit_driver = CreateObject("BRINENOR.DMS.WincarClient.Init_driver")
+        driver.Initialize(folder, folder & "\Archivi\Imposta.dat", "http://127.0.0.1:2326/WincarWS.asmx")
+        Assert.Equal("Il cliente con codice 4 contiene le seguenti mancanze/omissioni:" & vbCrLf & "Contatto telefonico", driver.CheckCliente(4))
+        Assert.StartsWith("La pratica 2 contiene le seguenti mancanze/omissioni:" & vbCrLf & "Pratica non FGA", driver.CheckPratica(2))
+    End Sub
+
 End Class
