@@ -74,9 +74,7 @@ Namespace Global.System.Data.OleDb
         Inherits List(Of OleDbParameter)
 
         Public Function Add(name As String, type As OleDbType) As OleDbParameter
-            Dim p As New OleDbParameter()
-            MyBase.Add(p)
-            Return p
+            Return AddWithValue(name, Nothing)
         End Function
 
         Public Function AddWithValue(name As String, value As Object) As OleDbParameter
