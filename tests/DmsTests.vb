@@ -73,6 +73,33 @@ Public Class DmsTests
     End Sub
 
     <Fact>
+    Public Sub AReceivedDossierTakesTheStoredCustomersVatCodesElseTheParameterCodes()
+        ' Parameter codes: parts 2 (10 %), labour 1 (22 %), material 3 (4 %), various 1 (22 %).
+        Funzioni.ScriviParametro("PARAMETRI", "CodiceIVARicambi", "2")
+        Funzioni.ScriviParametro("PARAMETRI", "CodiceIVAManodopera", "1")
+        Funzioni.ScriviParametro("PARAMETRI", "CodiceIVAMaterialiConsumo", "3")
+        Funzioni.ScriviParametro("PARAMETRI", "CodiceIVAVarie", "1")
+        ' Two more dossiers of the same DMS customer Id 1 (local customer 1 has no codes) for
+        ' the stored customers 3 (F_CIVAESE 3) and 5 (parts 3, labour 2).
+        For Each owner In {3, 5}
+            Dim dossier = Load(Of DossierWCDTO)(dms, "download", "12345", "dossiers", "9001.xml")
+            dossier.Id = 9000 + owner * 10
+            dossier.EServiceId = 5000 + owner * 10
+            dossier.Cliente.EServiceId = CInt(Tabelle("SELECT F___ESID FROM CLIENT WHERE F_CODCLI = " & owner)(0)(0))
+            Using f = File.Create(Path.Combine(dms, "download", "12345", "dossiers", dossier.Id & ".xml"))
+                Call New XmlSerializer(GetType(DossierWCDTO)).Serialize(f, dossier)
+            End Using
+        Next
+
+        Driver.Ricevi()
+
+        Dim vat = Function(eServiceId As Integer) String.Join(" ", Archivi("SELECT F_CIVRIC, F_CIVMAN, F_CIVMAT, F_CIVVAR, F_IVARIC, F_IVAMAN, F_IVAMAT, F_IVAVAR FROM TESPRE INNER JOIN CARVEI ON TESPRE.ID_CODPRE = CARVEI.F_NUMPRA WHERE CARVEI.F___ESID = " & eServiceId)(0).ItemArray)
+        Assert.Equal("2 1 3 1 10 22 4 22", vat(5001))
+        Assert.Equal("3 3 3 3 4 4 4 4", vat(5030))
+        Assert.Equal("3 2 3 1 4 10 4 22", vat(5050))
+    End Sub
+
+    <Fact>
     Public Sub ReceivingOneDossierByIdLeavesTheOthersWaiting()
         Driver.RiceviPratica(700)
         Assert.Equal(0, Archivi("SELECT * FROM CARVEI WHERE F___ESID = 5001").Count)

@@ -10,6 +10,7 @@ CREATE TABLE TIPIPRATICA (F_TPR_CODICE INT, F_TPR_CODTIP TEXT);
 
 -- 1 private, complete; 2 private, no name and no phone; 3 company, complete, on the DMS;
 -- 4 company, no phone; 5 company, complete, said to be on the DMS (350) but unknown there.
+-- 3 has one VAT code for all four categories (F_CIVAESE); 5 has its own parts and labour codes.
 INSERT INTO CLIENT (F_CODCLI, F___ESID, F_PRIVATO, F_RAGSOC, F_COGNOM, F___NOME, F_VIACLI, F_CITTAC, F_CAPCLI, F_PROCLI,
   F_PARIVA, F_CODFIS, F_TELEFO, F_CELLUL, F__EMAIL, F_PRIVACY, F____MKT, F_DATMKT)
 VALUES
@@ -24,6 +25,8 @@ VALUES
  (5, 350, 0, 'Blu Logistica Srl', NULL, NULL, 'Via Lagrange 8', 'Torino', '10123', 'TO', '04444444444', '04444444444',
   '0114444444', NULL, NULL, -1, -1, '2026-03-01 00:00:00');
 UPDATE CLIENT SET F___ESUP = '2026-06-01 10:00:00' WHERE F_CODCLI IN (3, 5);
+UPDATE CLIENT SET F_CIVAESE = 3, F_CIVARIC = 1 WHERE F_CODCLI = 3;
+UPDATE CLIENT SET F_CIVARIC = 3, F_CIVAMAN = 2 WHERE F_CODCLI = 5;
 INSERT INTO ASSICU VALUES (1, 'A001', 'Assicurazioni Alfa'), (2, 'B002', 'Beta Assicura');
 INSERT INTO CodiciIVA VALUES (1, 1, 22, 'IVA 22 %'), (2, 2, 10, 'IVA 10 %'), (3, 3, 4, 'IVA 4 %');
 INSERT INTO TIPIPRATICA VALUES (1, 'C'), (2, 'M');
