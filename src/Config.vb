@@ -88,14 +88,18 @@ Partial Friend Class Config
             F.TopMost = True
             F.ShowDialog()
             F.Close()
+            F.Dispose()
             Me.TopMost = True
 
         Catch ex As Exception
             Logga(ex.Message, LogType.Info)
         Finally
 
-            ' Runs even after an exception, so the form is never left disabled.
+            ' Runs even after an exception, so the form is never left disabled, waiting or below
+            ' other windows.
             Me.Enabled = True
+            Me.Cursor = Cursors.Default
+            Me.TopMost = True
 
         End Try
 

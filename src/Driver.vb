@@ -126,6 +126,7 @@ Public Module Driver
                 ' sets are in place only for arguments that come after apppath.
                 For Each strCommand In commandLineArgs
 
+                    aPair = Nothing
                     Select Case True
                         Case (Not String.IsNullOrEmpty(strCommand) AndAlso strCommand.Contains(delimit))
                             ' Only the text before the first '|' and between the first and second
@@ -743,9 +744,10 @@ Public Module Driver
 
             For cnt As Integer = 0 To filesLogFile.Length - 1
                 Dim pieces() As String = filesLogFile(cnt).Name.Split("_"c)
-                ' A name with no underscore has no date piece and is deleted.
+                ' A name with no underscore has no date piece and is deleted, unless it is the
+                ' current log, which was not rotated because it was written today.
                 If pieces.Length = 1 Then
-                    System.IO.File.Delete(filesLogFile(cnt).FullName)
+                    If Not logFile.EndsWith("\" & filesLogFile(cnt).Name) Then System.IO.File.Delete(filesLogFile(cnt).FullName)
                 Else
                     Dim validData As Date = Nothing
                     ' The date is parsed back in the current culture after turning '-' into '/'.

@@ -150,7 +150,7 @@ Module Funzioni
                         If InStr(CStr(rVar), ",") > 0 Then
                             If InStr(CStr(rVar), ".") > 0 Then
                                 ' ...il separatore delle migliaia è '.' e il separatore decimale è ','
-                                rVar = Replace(CStr(rVar), ",", "")
+                                rVar = Replace(Replace(CStr(rVar), ".", ""), ",", ".")
                             Else
                                 ' ...il separatore delle migliaia è ',' e il separatore decimale è '.'
                                 rVar = Replace(CStr(rVar), ",", ".")
@@ -176,7 +176,7 @@ Module Funzioni
                         If InStr(CStr(rVar), ",") > 0 Then
                             If InStr(CStr(rVar), ".") > 0 Then
                                 ' ...il separatore delle migliaia è '.' e il separatore decimale è ','
-                                rVar = Replace(CStr(rVar), ",", "")
+                                rVar = Replace(Replace(CStr(rVar), ".", ""), ",", ".")
                             Else
                                 ' ...il separatore delle migliaia è ',' e il separatore decimale è '.'
                                 rVar = Replace(CStr(rVar), ",", ".")
@@ -293,7 +293,7 @@ Module Funzioni
             Using cmd As New OleDbCommand()
                 cmd.Connection = MyConFe
                 MyConFe.Open()
-                cmd.Connection = MyConFe
+                cmd.Connection = transaction.Connection
                 cmd.Transaction = transaction
                 cmd.CommandText = sql
                 numeroRecord = cmd.ExecuteNonQuery()

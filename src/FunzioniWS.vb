@@ -533,7 +533,7 @@ Public Module FunzioniWS
             Try
                 Dim valori As String() = listaAbbinamenti(p).Split("|"c)
                 ' Both parts convert implicitly to Integer. An entry without two numeric parts
-                ' throws, falls into the empty Catch and is left out of the returned count.
+                ' throws, is logged and is left out of the returned count.
                 Dim codCliWincar As Integer = valori(0)
                 Dim codCliDMS As Integer = valori(1)
                 ' Each entry is "localCode|serviceCode", and the service code is stored negated.
@@ -544,7 +544,7 @@ Public Module FunzioniWS
                 EseguiSQL("UPDATE CLIENT SET F___ESUP = " & cp_ToStr("D", Now, 0) & ", F___ESID = " & CStr(-1 * codCliDMS) & " WHERE F_CODCLI = " & CStr(codCliWincar), NFILE_Tabelle)
                 i += 1
             Catch ex As Exception
-
+                Logga(ex.Message, LogType.Error)
             End Try
         Next
 

@@ -33,6 +33,7 @@ Public Class LogConsole
         ' label then shows 9.
         If Val(lblSec.Text) = 0 Then
             Hide()
+            Timer1.Stop()
             lblSec.Text = "10"
             Button1.Visible = False
             Button1.Text = ""

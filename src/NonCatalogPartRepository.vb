@@ -17,7 +17,7 @@ Public Class NonCatalogPartRepository : Inherits WincarRepository
         Using conn = New OleDbConnection(Me.ArchivesConnectionString)
             conn.Open()
 
-            Using command = New OleDbCommand("SELECT * FROM Varie WHERE F_EXPORT = 1 AND (NOT F_CODEXT IS NULL OR F_CODEXT <> '')", conn)
+            Using command = New OleDbCommand("SELECT * FROM Varie WHERE F_EXPORT = 1 AND (NOT F_CODEXT IS NULL AND F_CODEXT <> '')", conn)
 
                 Using reader = command.ExecuteReader()
                     If reader.HasRows = True Then

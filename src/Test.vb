@@ -107,6 +107,7 @@ Friend Class Test
             Funzioni.Logga(ex.Message, Funzioni.LogType.Info)
         Finally
             Me.Enabled = True
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 

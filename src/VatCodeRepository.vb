@@ -41,11 +41,11 @@ Public Class VatCodeRepository  'non necessita di interfaccia : ci lavoro in un'
                 If result Is Nothing Then
                     'inserisco se non esiste
                     q = New StringBuilder()
-                    q.AppendLine(String.Format("SELECT MAX({0}) AS MAX_CODIVA FROM CodiciIVA", VatCode.GetDatabaseFieldName("VatCode")))
+                    q.AppendLine(String.Format("SELECT MAX({0}) AS MAX_CODIVA FROM CodiciIVA", VatCode.GetDatabaseFieldName(NameOf(VatCode.Id))))
                     Dim codeMax As Integer
 
                     Using command = New OleDbCommand(q.ToString(), conn)
-                        Integer.TryParse(command.ExecuteScalar(), codeMax)
+                        Integer.TryParse(Convert.ToString(command.ExecuteScalar()), codeMax)
                         ' The new Id is one above the maximum read: a maximum of 22 gives Id 23.
                         codeMax = codeMax + 1
                     End Using
@@ -156,8 +156,8 @@ Public Class VatCodeRepository  'non necessita di interfaccia : ci lavoro in un'
     ''' <summary>
     ''' Reads only the first matching row; a code with no row in CodiciIVA gives 0.
     ''' </summary>
-    Private Function GetPerc(vatCode As Integer) As Integer
-        Dim result As Integer
+    Private Function GetPerc(vatCode As Integer) As Double
+        Dim result As Double
         Using conn = New OleDbConnection(Me.ArchivesConnectionString)
             conn.Open()
 
@@ -166,7 +166,7 @@ Public Class VatCodeRepository  'non necessita di interfaccia : ci lavoro in un'
 
                 Using reader = command.ExecuteReader()
                     While reader.Read()
-                        result = reader.GetValue(Of Integer)("F_IVA_PERCEN", 0)
+                        result = reader.GetValue(Of Double)("F_IVA_PERCEN", 0)
                         Exit While
                     End While
                 End Using

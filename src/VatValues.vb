@@ -95,7 +95,7 @@ Public Class VatValues
         Dim ret As KeyValuePair(Of Integer, Double)
 
         If vatValue > 0 Then
-            Dim dtVat As DataTable = Funzioni.ApriDataTable("SELECT * FROM CodiciIVA WHERE F_IVA_PERCEN = " & vatValue, Percorsi.NFILE_Tabelle)
+            Dim dtVat As DataTable = Funzioni.ApriDataTable("SELECT * FROM CodiciIVA WHERE F_IVA_PERCEN = " & Funzioni.cp_ToStr("N", vatValue, 0), Percorsi.NFILE_Tabelle)
             If dtVat Is Nothing OrElse dtVat.Rows.Count = 0 Then
                 'Ricerco l'ultimo codice IVA inserito considerando come valore possibile la cifra intera in ordine verso l'alto considerata valore IVA
                 Dim newCode As Integer = 0
@@ -107,8 +107,8 @@ Public Class VatValues
                     Dim newDescrip As String = String.Format("IVA {0} %", vatValue)
                     Dim sql As String = "INSERT INTO CodiciIVA (F_IVA_CODIVA, F_IVA_CODICE, F_IVA_PERCEN, F_IVA_DESCRI) VALUES ( "
                     sql = sql & newCode
-                    sql = sql & " , " & vatValue
-                    sql = sql & " , " & vatValue
+                    sql = sql & " , " & Funzioni.cp_ToStr("N", vatValue, 0)
+                    sql = sql & " , " & Funzioni.cp_ToStr("N", vatValue, 0)
                     sql = sql & " , " & Funzioni.cp_ToStr("T", newDescrip, 0)
                     sql = sql & " ) "
                     If Funzioni.EseguiSQL(sql, Percorsi.NFILE_Tabelle) = 0 Then

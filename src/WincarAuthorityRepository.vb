@@ -19,7 +19,7 @@ Public Class WincarAuthorityRepository : Inherits WincarRepository
                 Using command = New OleDbCommand("SELECT F_ENT___ENTE FROM Enti WHERE F_ENT_____ID = @authorityId", conn)
                     command.Parameters.AddWithValue("@authorityId", authorityId)
                     ' ExecuteScalar reads only the first column of the first row.
-                    result = CStr(command.ExecuteScalar())
+                    result = TryCast(command.ExecuteScalar(), String)
                 End Using
             End Using
         End If

@@ -13,7 +13,7 @@ Public NotInheritable Class WincarCustomerMapper
         ' Both guards run before any copying: a null DTO or an EServiceId of zero or less throws
         ' and no entity is built.
         If customerDto Is Nothing Then Throw New ArgumentNullException(String.Format(" {0} cannot be null.", NameOf(customerDto)))
-        If customerDto.EServiceId <= 0L Then Throw New ArgumentNullException(String.Format(" {0} cannot be <= 0.", NameOf(customerDto.EServiceId)))
+        If customerDto.EServiceId <= 0L Then Throw New ArgumentOutOfRangeException(String.Format(" {0} cannot be <= 0.", NameOf(customerDto.EServiceId)))
 
         Dim entity As New WincarCustomer
         entity.Address = customerDto.Address

@@ -116,7 +116,7 @@ Public Class WincarCustomerRepository
                     ' the insert. For example, if the highest key is 120, the new row gets
                     ' 121.
                     Using cmdGetLastId As New OleDbCommand("SELECT MAX(F_CODCLI) AS Ultimo FROM Client", db, tran)
-                        Integer.TryParse(CStr(cmdGetLastId.ExecuteScalar()), id)
+                        Integer.TryParse(Convert.ToString(cmdGetLastId.ExecuteScalar()), id)
                         id += 1
                     End Using
                     ' Only the key and the service id are inserted here. The UPDATE below

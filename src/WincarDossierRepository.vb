@@ -162,7 +162,7 @@ Public Class WincarDossierRepository
         Dim result As Integer
 
         Using command As New OleDbCommand("SELECT MAX(F_NUMPRA) AS dossierIdMax FROM CARVEI", connection, transaction)
-            Integer.TryParse(command.ExecuteScalar(), result)
+            Integer.TryParse(Convert.ToString(command.ExecuteScalar()), result)
         End Using
         Return result
     End Function
@@ -398,7 +398,7 @@ Public Class WincarDossierRepository
                 insertText = " INSERT INTO RIGPRE ( ID_CODPRE "
                 insertText &= ",F_NUMPRE,F_ORDINE,F_CODGUI,F_DESART"
                 insertText &= ",F_PREZZO,F_QUANTI,F___TIPO,F_TIPRIC"
-                insertText &= ",F_VALUTA"
+                insertText &= ",F_VALUTA,F_STARIG"
                 insertText &= " ) VALUES ( "
 
                 insertText &= dossierId
@@ -414,6 +414,7 @@ Public Class WincarDossierRepository
                 insertText &= " , " & cp_ToStr("T", "VC", 0)
                 insertText &= " , " & cp_ToStr("T", "S", 0)
                 insertText &= " , " & cp_ToStr("T", "Euro", 0)
+                insertText &= " , " & cp_ToStr("T", "", 0)
                 insertText &= " ) "
 
                 Using command As New OleDbCommand(insertText, connection, transaction)

@@ -73,8 +73,34 @@ Public Class DmsTests
     End Sub
 
     <Fact>
+    Public Sub ReceivingADossierAgainReplacesItsLinesAndItsDisposalLine()
+        Dim dossier = Load(Of DossierWCDTO)(dms, "download", "12345", "dossiers", "9001.xml")
+        dossier.Estimate.GarbageDisposalAmount = 25
+        For Each run In {1, 2}
+            Using f = File.Create(Path.Combine(dms, "download", "12345", "dossiers", "9001.xml"))
+                Call New XmlSerializer(GetType(DossierWCDTO)).Serialize(f, dossier)
+            End Using
+            Driver.RiceviPratica(5001)
+        Next
+        Assert.Equal(3, Archivi("SELECT * FROM RIGPRE WHERE ID_CODPRE = 6").Count)
+    End Sub
+
+    <Fact>
+    Public Sub IntoEmptyTablesTheFirstCustomerAndDossierAreNumberOneAndANamelessAuthorityIsNone()
+        Funzioni.EseguiSQL("DELETE FROM CLIENT", Percorsi.NFILE_Tabelle)
+        Funzioni.EseguiSQL("DELETE FROM CARVEI", Percorsi.NFILE_Archivi)
+        Funzioni.EseguiSQL("UPDATE Enti SET F_ENT___ENTE = NULL", Percorsi.NFILE_ImpostaDat)
+        Driver.RiceviPratica(5001)
+        Assert.Equal(1, CInt(Tabelle("SELECT F_CODCLI FROM CLIENT WHERE F___ESID = 1001")(0)(0)))
+        Dim received = Archivi("SELECT F_NUMPRA, F_CANALI FROM CARVEI WHERE F___ESID = 5001")(0)
+        Assert.Equal(1, CInt(received(0)))
+        Assert.Equal("Nessuna", received(1))
+    End Sub
+
+    <Fact>
     Public Sub AReceivedDossierTakesTheStoredCustomersVatCodesElseTheParameterCodes()
-        ' Parameter codes: parts 2 (10 %), labour 1 (22 %), material 3 (4 %), various 1 (22 %).
+        ' Parameter codes: parts 2 (10 %), labour 1 (22 %), material 3 (4.5 %), various 1 (22 %).
+        Funzioni.EseguiSQL("UPDATE CodiciIVA SET F_IVA_PERCEN = 4.5 WHERE F_IVA_CODICE = 3", Percorsi.NFILE_Tabelle)
         Funzioni.ScriviParametro("PARAMETRI", "CodiceIVARicambi", "2")
         Funzioni.ScriviParametro("PARAMETRI", "CodiceIVAManodopera", "1")
         Funzioni.ScriviParametro("PARAMETRI", "CodiceIVAMaterialiConsumo", "3")
@@ -94,9 +120,9 @@ Public Class DmsTests
         Driver.Ricevi()
 
         Dim vat = Function(eServiceId As Integer) String.Join(" ", Archivi("SELECT F_CIVRIC, F_CIVMAN, F_CIVMAT, F_CIVVAR, F_IVARIC, F_IVAMAN, F_IVAMAT, F_IVAVAR FROM TESPRE INNER JOIN CARVEI ON TESPRE.ID_CODPRE = CARVEI.F_NUMPRA WHERE CARVEI.F___ESID = " & eServiceId)(0).ItemArray)
-        Assert.Equal("2 1 3 1 10 22 4 22", vat(5001))
-        Assert.Equal("3 3 3 3 4 4 4 4", vat(5030))
-        Assert.Equal("3 2 3 1 4 10 4 22", vat(5050))
+        Assert.Equal("2 1 3 1 10 22 4.5 22", vat(5001))
+        Assert.Equal("3 3 3 3 4.5 4.5 4.5 4.5", vat(5030))
+        Assert.Equal("3 2 3 1 4.5 10 4.5 22", vat(5050))
     End Sub
 
     <Fact>
@@ -193,6 +219,7 @@ Public Class DmsTests
 
     <Fact>
     Public Sub RicambiNonACatalogoInviaSendsThePartsMarkedForExport()
+        Funzioni.EseguiSQL("INSERT INTO Varie (F_CODART, F_EXPORT, F_CODEXT) VALUES ('V003', 1, '')", Percorsi.NFILE_Archivi)
         Assert.Equal("", Driver.RicambiNonACatalogoInvia())
         Dim part = Assert.Single(Load(Of List(Of NonCatalogPartDTO))(dms, "parts", "12345.xml"))
         Assert.Equal("V001", part.PartCode)

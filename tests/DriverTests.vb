@@ -8,6 +8,13 @@ Public Class DriverTests
     End Sub
 
     <Fact>
+    Public Sub TodaysLogIsKeptWhenTheLogsAreCleanedAtStart()
+        Funzioni.Logga("Esecuzione precedente", Funzioni.LogType.Info)
+        Driver.PulisciLog()
+        Assert.Contains("Esecuzione precedente", File.ReadAllText(Driver.logFile))
+    End Sub
+
+    <Fact>
     Public Sub ApppathInitializesPathsOptionsAndCompany()
         Dim folder = Installation.Create()
         Driver.Execute(New ReadOnlyCollection(Of String)({$"apppath|{folder}@{folder}\Archivi\Imposta.dat@http://127.0.0.1:2326/WincarWS.asmx"}))

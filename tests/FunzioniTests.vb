@@ -36,11 +36,42 @@ Public Class FunzioniTests
         Dim previous = Thread.CurrentThread.CurrentCulture
         Try
             Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
-            Assert.Equal("1234.5", Funzioni.cp_ToStr("N", "1,234.5"))
+            Assert.Equal("1234.5", Funzioni.cp_ToStr("N", "1.234,5"))
+            Assert.Equal("1234.56", Funzioni.cp_ToStr("V", "1.234,56"))
             Assert.Equal("12.5", Funzioni.cp_ToStr("N", "12,5"))
             Assert.Equal("0", Funzioni.cp_ToStr("N", " "))
             Assert.Equal("0", Funzioni.cp_ToStr("V", DBNull.Value))
             Assert.Equal("12.50", Funzioni.cp_ToStr("S", 12.5))
+        Finally
+            Thread.CurrentThread.CurrentCulture = previous
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StatementRunsInTheCallersTransaction()
+        Installation.Initialized()
+        ' The program's own OleDbConnection, whose name System.Data also holds.
+        Dim jet = GetType(Funzioni).Assembly.GetType("System.Data.OleDb.OleDbConnection")
+        Using connection As IDisposable = Activator.CreateInstance(jet, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Percorsi.NFILE_Tabelle)
+            CObj(connection).Open()
+            Using transaction As IDisposable = CObj(connection).BeginTransaction()
+                Assert.Equal(1, Funzioni.EseguiSQL(transaction, "UPDATE CLIENT SET F_TELEFO = '1' WHERE F_CODCLI = 1", Percorsi.NFILE_Tabelle))
+            End Using
+        End Using
+        Assert.Equal("011123456", Rows("SELECT F_TELEFO FROM CLIENT WHERE F_CODCLI = 1", Percorsi.NFILE_Tabelle)(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub AMissingVatRateIsAddedAfterTheHighestIdAndFoundWhateverTheCulture()
+        Installation.Initialized()
+        ' Id 4 repeats code 3, so the highest Id is above the highest code.
+        Funzioni.EseguiSQL("INSERT INTO CodiciIVA VALUES (4, 3, 8.5, 'IVA 8,5 %')", Percorsi.NFILE_Tabelle)
+        Assert.Equal(5, New VatCodeRepository(Percorsi.NFILE_Tabelle).GetConcreteVatValue(5).Id)
+        Dim previous = Thread.CurrentThread.CurrentCulture
+        Try
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+            Assert.Equal(New KeyValuePair(Of Integer, Double)(4, 8.5), VatValues.GetConcreteVatValue(8.5))
+            Assert.Equal(9.5, VatValues.GetConcreteVatValue(9.5).Value)
         Finally
             Thread.CurrentThread.CurrentCulture = previous
         End Try

@@ -40,7 +40,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function BeginTransaction() As OleDbTransaction
-            Return New OleDbTransaction(Sqlite.BeginTransaction())
+            Return New OleDbTransaction(Sqlite.BeginTransaction(), Me)
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -52,9 +52,11 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
 
         Private ReadOnly inner As SqliteTransaction
+        Public ReadOnly Property Connection As OleDbConnection
 
-        Public Sub New(inner As SqliteTransaction)
+        Public Sub New(inner As SqliteTransaction, connection As OleDbConnection)
             Me.inner = inner
+            Me.Connection = connection
         End Sub
 
         Public Sub Commit()
