@@ -13,6 +13,12 @@ Public Class DmsTests
         End Using
     End Function
 
+    Private Shared Sub Save(Of T)(value As T, ParamArray parts As String())
+        Using f = File.Create(Path.Combine(parts))
+            Call New XmlSerializer(GetType(T)).Serialize(f, value)
+        End Using
+    End Sub
+
     Private Function Archivi(sql As String) As DataRowCollection
         Return Rows(sql, Percorsi.NFILE_Archivi)
     End Function
@@ -24,9 +30,7 @@ Public Class DmsTests
     <Fact>
     Public Sub ReceivingCustomersInsertsAndUpdatesThemAndMarksThemDownloaded()
         Dim verdi As New CustomerWCDTO With {.Id = 2, .EServiceId = 300, .LastName = "Autotrasporti Verdi Spa", .VatCode = "09876543210", .PhoneNumber = "0119999999"}
-        Using f = File.Create(Path.Combine(dms, "download", "12345", "customers", "2.xml"))
-            Call New XmlSerializer(GetType(CustomerWCDTO)).Serialize(f, verdi)
-        End Using
+        Save(verdi, dms, "download", "12345", "customers", "2.xml")
 
         Driver.RiceviCliente(0)
 
@@ -77,9 +81,7 @@ Public Class DmsTests
         Dim dossier = Load(Of DossierWCDTO)(dms, "download", "12345", "dossiers", "9001.xml")
         dossier.Estimate.GarbageDisposalAmount = 25
         For Each run In {1, 2}
-            Using f = File.Create(Path.Combine(dms, "download", "12345", "dossiers", "9001.xml"))
-                Call New XmlSerializer(GetType(DossierWCDTO)).Serialize(f, dossier)
-            End Using
+            Save(dossier, dms, "download", "12345", "dossiers", "9001.xml")
             Driver.RiceviPratica(5001)
         Next
         Assert.Equal(3, Archivi("SELECT * FROM RIGPRE WHERE ID_CODPRE = 6").Count)
@@ -112,9 +114,7 @@ Public Class DmsTests
             dossier.Id = 9000 + owner * 10
             dossier.EServiceId = 5000 + owner * 10
             dossier.Cliente.EServiceId = CInt(Tabelle("SELECT F___ESID FROM CLIENT WHERE F_CODCLI = " & owner)(0)(0))
-            Using f = File.Create(Path.Combine(dms, "download", "12345", "dossiers", dossier.Id & ".xml"))
-                Call New XmlSerializer(GetType(DossierWCDTO)).Serialize(f, dossier)
-            End Using
+            Save(dossier, dms, "download", "12345", "dossiers", dossier.Id & ".xml")
         Next
 
         Driver.Ricevi()
