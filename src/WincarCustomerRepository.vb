@@ -14,7 +14,7 @@ Public Class WincarCustomerRepository
 
     Public Function GetCustomerByEserviceId(eServiceId As Long) As WincarCustomer
         If eServiceId <= 0 Then
-            Throw New ArgumentOutOfRangeException($"{"eServiceId"} cannot be <=0.")
+            Throw New ArgumentOutOfRangeException($"{NameOf(eServiceId)} cannot be <=0.")
         End If
 
         Dim result As WincarCustomer = Nothing
@@ -75,7 +75,7 @@ Public Class WincarCustomerRepository
     ''' </summary>
     Public Function GetCustomerIdByEserviceId(eServiceId As Long) As Integer
         If eServiceId <= 0 Then
-            Throw New ArgumentOutOfRangeException($"{"eServiceId"} cannot be <=0.")
+            Throw New ArgumentOutOfRangeException($"{NameOf(eServiceId)} cannot be <=0.")
         End If
 
         Dim result As Integer
@@ -96,12 +96,12 @@ Public Class WincarCustomerRepository
     ''' </summary>
     Public Sub CreateOrUpdateCustomer(cus As WincarCustomer)
         If cus Is Nothing Then
-            Throw New ArgumentNullException($"{"cus"} cannot be null.")
+            Throw New ArgumentNullException($"{NameOf(cus)} cannot be null.")
         End If
         ' For a numeric id, comparing with Nothing tests for zero. Negative ids are rejected
         ' later by FindCustomer.
         If cus.EServiceId = Nothing Then
-            Throw New ArgumentOutOfRangeException($"{"EServiceId"} cannot be null.")
+            Throw New ArgumentOutOfRangeException($"{NameOf(cus.EServiceId)} cannot be null.")
         End If
 
         ' The match is looked up on separate connections before the transaction starts.
@@ -133,46 +133,46 @@ Public Class WincarCustomerRepository
                 ' OleDb ignores parameter names and binds by position, so each helper call
                 ' must be appended to the SQL in the same order as it adds its "?"
                 ' placeholder.
-                Using cmdInsFirst As New OleDbCommand(String.Empty, db, tran)
+                Using cmdUpdate As New OleDbCommand(String.Empty, db, tran)
                     queryText = " UPDATE CLIENT SET "
                     If cus.IsIndividual Then
-                        queryText &= " F___NOME = " & AddTextParameter(cmdInsFirst, cus.FirstName, 40)
-                        queryText &= " , F_COGNOM = " & AddTextParameter(cmdInsFirst, cus.LastName, 40)
+                        queryText &= " F___NOME = " & AddTextParameter(cmdUpdate, cus.FirstName, 40)
+                        queryText &= " , F_COGNOM = " & AddTextParameter(cmdUpdate, cus.LastName, 40)
                         ' Individuals get the display name "LastName FirstName", cut to 40
                         ' characters. For example, a 25-character last name plus a space plus
                         ' a 20-character first name is 46 characters, and only the first 40
                         ' are kept.
-                        queryText &= " , F_RAGSOC = " & AddTextParameter(cmdInsFirst, cus.LastName & " " & cus.FirstName, 40)
+                        queryText &= " , F_RAGSOC = " & AddTextParameter(cmdUpdate, cus.LastName & " " & cus.FirstName, 40)
                     Else
-                        queryText &= " F_RAGSOC = " & AddTextParameter(cmdInsFirst, cus.LastName, 40)
+                        queryText &= " F_RAGSOC = " & AddTextParameter(cmdUpdate, cus.LastName, 40)
                     End If
-                    queryText &= " , F_VIACLI = " & AddTextParameter(cmdInsFirst, cus.Address, 40)
-                    queryText &= " , F_CITTAC = " & AddTextParameter(cmdInsFirst, cus.City, 40)
-                    queryText &= " , F_CAPCLI = " & AddTextParameter(cmdInsFirst, cus.Zip, 5)
-                    queryText &= " , F_PROCLI = " & AddTextParameter(cmdInsFirst, cus.Province, 2)
-                    queryText &= " , F_PARIVA = " & AddTextParameter(cmdInsFirst, cus.VatCode, 16)
-                    queryText &= " , F_TELEFO = " & AddTextParameter(cmdInsFirst, cus.PhoneNumber, 50)
-                    queryText &= " , F_NUMFAX = " & AddTextParameter(cmdInsFirst, cus.FaxNumber, 50)
-                    queryText &= " , F_CELLUL = " & AddTextParameter(cmdInsFirst, cus.MobileNumber, 50)
-                    queryText &= " , F__EMAIL = " & AddTextParameter(cmdInsFirst, cus.eMail, 255)
-                    queryText &= " , F_LUONAS = " & AddTextParameter(cmdInsFirst, cus.BirthPlace, 50)
-                    queryText &= " , F_DATNAS = " & AddDateParameter(cmdInsFirst, cus.BirthDate)
-                    queryText &= " , F_CODFIS = " & AddTextParameter(cmdInsFirst, cus.FiscalCode, 16)
-                    queryText &= " , F_PRIVATO = " & AddBooleanParameter(cmdInsFirst, cus.IsIndividual)
+                    queryText &= " , F_VIACLI = " & AddTextParameter(cmdUpdate, cus.Address, 40)
+                    queryText &= " , F_CITTAC = " & AddTextParameter(cmdUpdate, cus.City, 40)
+                    queryText &= " , F_CAPCLI = " & AddTextParameter(cmdUpdate, cus.Zip, 5)
+                    queryText &= " , F_PROCLI = " & AddTextParameter(cmdUpdate, cus.Province, 2)
+                    queryText &= " , F_PARIVA = " & AddTextParameter(cmdUpdate, cus.VatCode, 16)
+                    queryText &= " , F_TELEFO = " & AddTextParameter(cmdUpdate, cus.PhoneNumber, 50)
+                    queryText &= " , F_NUMFAX = " & AddTextParameter(cmdUpdate, cus.FaxNumber, 50)
+                    queryText &= " , F_CELLUL = " & AddTextParameter(cmdUpdate, cus.MobileNumber, 50)
+                    queryText &= " , F__EMAIL = " & AddTextParameter(cmdUpdate, cus.eMail, 255)
+                    queryText &= " , F_LUONAS = " & AddTextParameter(cmdUpdate, cus.BirthPlace, 50)
+                    queryText &= " , F_DATNAS = " & AddDateParameter(cmdUpdate, cus.BirthDate)
+                    queryText &= " , F_CODFIS = " & AddTextParameter(cmdUpdate, cus.FiscalCode, 16)
+                    queryText &= " , F_PRIVATO = " & AddBooleanParameter(cmdUpdate, cus.IsIndividual)
 
-                    queryText &= " , F____MKT = " & AddBooleanParameter(cmdInsFirst, cus.PrivacyChannelOneGranted)
-                    queryText &= " , F____PRF = " & AddBooleanParameter(cmdInsFirst, cus.PrivacyChannelTwoGranted)
-                    queryText &= " , F_FCAMKT = " & AddBooleanParameter(cmdInsFirst, cus.PrivacyChannelThreeGranted)
-                    queryText &= " , F_FCAPRF = " & AddBooleanParameter(cmdInsFirst, cus.PrivacyChannelFourGranted)
-                    queryText &= " , F___3MKT = " & AddBooleanParameter(cmdInsFirst, cus.PrivacyChannelFiveGranted)
-                    queryText &= " , F___3PRF = " & AddBooleanParameter(cmdInsFirst, cus.PrivacyChannelSixGranted)
+                    queryText &= " , F____MKT = " & AddBooleanParameter(cmdUpdate, cus.PrivacyChannelOneGranted)
+                    queryText &= " , F____PRF = " & AddBooleanParameter(cmdUpdate, cus.PrivacyChannelTwoGranted)
+                    queryText &= " , F_FCAMKT = " & AddBooleanParameter(cmdUpdate, cus.PrivacyChannelThreeGranted)
+                    queryText &= " , F_FCAPRF = " & AddBooleanParameter(cmdUpdate, cus.PrivacyChannelFourGranted)
+                    queryText &= " , F___3MKT = " & AddBooleanParameter(cmdUpdate, cus.PrivacyChannelFiveGranted)
+                    queryText &= " , F___3PRF = " & AddBooleanParameter(cmdUpdate, cus.PrivacyChannelSixGranted)
 
-                    queryText &= " , F_DATMKT = " & AddDateParameter(cmdInsFirst, cus.PrivacyChannelOneDate)
-                    queryText &= " , F_DATPRF = " & AddDateParameter(cmdInsFirst, cus.PrivacyChannelTwoDate)
-                    queryText &= " , F_DATFCAMKT = " & AddDateParameter(cmdInsFirst, cus.PrivacyChannelThreeDate)
-                    queryText &= " , F_DATFCAPRF = " & AddDateParameter(cmdInsFirst, cus.PrivacyChannelFourDate)
-                    queryText &= " , F_DAT3MKT = " & AddDateParameter(cmdInsFirst, cus.PrivacyChannelFiveDate)
-                    queryText &= " , F_DAT3PRF = " & AddDateParameter(cmdInsFirst, cus.PrivacyChannelSixDate)
+                    queryText &= " , F_DATMKT = " & AddDateParameter(cmdUpdate, cus.PrivacyChannelOneDate)
+                    queryText &= " , F_DATPRF = " & AddDateParameter(cmdUpdate, cus.PrivacyChannelTwoDate)
+                    queryText &= " , F_DATFCAMKT = " & AddDateParameter(cmdUpdate, cus.PrivacyChannelThreeDate)
+                    queryText &= " , F_DATFCAPRF = " & AddDateParameter(cmdUpdate, cus.PrivacyChannelFourDate)
+                    queryText &= " , F_DAT3MKT = " & AddDateParameter(cmdUpdate, cus.PrivacyChannelFiveDate)
+                    queryText &= " , F_DAT3PRF = " & AddDateParameter(cmdUpdate, cus.PrivacyChannelSixDate)
 
                     ' This is written as a literal rather than a "?" placeholder, so it does
                     ' not shift parameter positions. It also stamps the service id onto a
@@ -189,12 +189,12 @@ Public Class WincarCustomerRepository
                         queryText &= " , F_PRIVACY = -2 "
                     End If
                     ' Records the moment of this write, in local time.
-                    queryText &= " , F___ESUP = " & AddDateParameter(cmdInsFirst, Now)
+                    queryText &= " , F___ESUP = " & AddDateParameter(cmdUpdate, Now)
                     ' The key is appended as text rather than as a parameter, so this clause
                     ' must stay last and the positional binding is unaffected.
                     queryText &= " WHERE F_CODCLI = " & cp_ToStr("N", id, 0)
-                    cmdInsFirst.CommandText = queryText
-                    cmdInsFirst.ExecuteNonQuery()
+                    cmdUpdate.CommandText = queryText
+                    cmdUpdate.ExecuteNonQuery()
                 End Using
 
                 ' If anything above throws, the transaction is disposed without a commit, and
@@ -242,7 +242,7 @@ Public Class WincarCustomerRepository
     ''' </summary>
     Private Function FindCustomer(eServiceId As Long, vatCode As String, fiscalCode As String) As Integer
         If eServiceId <= 0 Then
-            Throw New ArgumentOutOfRangeException($"{"eServiceId"} cannot be <=0.")
+            Throw New ArgumentOutOfRangeException($"{NameOf(eServiceId)} cannot be <=0.")
         End If
 
         Dim customerId As Integer = GetCustomerIdByEserviceId(eServiceId)
