@@ -567,26 +567,26 @@ Public Class WincarDossierRepository
                 Case Else
                     Select Case dos.WorkOrderStatus
                         Case DMS.WorkOrderStatus.Preventivo
-                            updateText &= " , F_CHIUS2 = " & 10
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.Preventivo
                         Case DMS.WorkOrderStatus.Accettato
-                            updateText &= " , F_CHIUS2 = " & 30
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.Accettazione
                         Case DMS.WorkOrderStatus.Consegnato
-                            updateText &= " , F_CHIUS2 = " & 100
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.Consegnata
                         Case DMS.WorkOrderStatus.DaCollaudare
-                            updateText &= " , F_CHIUS2 = " & 60
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.DaCollaudare
                         Case DMS.WorkOrderStatus.InConsegna
-                            updateText &= " , F_CHIUS2 = " & 90
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.InConsegna
                         Case DMS.WorkOrderStatus.Inlavorazione
-                            updateText &= " , F_CHIUS2 = " & 50
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.Lavorazione
                         Case DMS.WorkOrderStatus.Prenotato
-                            updateText &= " , F_CHIUS2 = " & 0
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.Aperta
                         Case Else
-                            updateText &= " , F_CHIUS2 = " & 30
+                            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.Accettazione
                     End Select
 
             End Select
         Else
-            updateText &= " , F_CHIUS2 = " & 30
+            updateText &= " , F_CHIUS2 = " & enums.WinCarStatoPratica.Accettazione
 
         End If
 
