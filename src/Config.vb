@@ -4,7 +4,7 @@ Partial Friend Class Config
 
         txtServer.Text = DMSServices
         txtAccCode.Text = DMSAccCode
-        If MinutiSincronizzazione = 0 Then MinutiSincronizzazione = 0
+        If MinutiSincronizzazione = 0 Then MinutiSincronizzazione = MinutiSincronizzazioneDefault
         ' Values outside the 0 to 1000 range set in the designer make NumericUpDown throw
         ' ArgumentOutOfRangeException here.
         minutiSync.Value = MinutiSincronizzazione

@@ -212,7 +212,7 @@ Public Module Driver
             ' MINUTI DI SINCRONIZZAZIONE AUTOMATICA
             '--------------------------------------------------------------------
             MinutiSincronizzazione = 0
-            If Decimal.Compare(MinutiSincronizzazione, 0) = 0 Then MinutiSincronizzazione = 0
+            If MinutiSincronizzazione = 0 Then MinutiSincronizzazione = MinutiSincronizzazioneDefault
 
             TentativiSincronia = MyValDec(LeggiParametro("WCDMSWEBCAR", "TentativiSincronia", ""))
 
