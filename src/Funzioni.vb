@@ -54,7 +54,7 @@ Module Funzioni
     ''' </summary>
     Public Function GetFieldNull(ByVal field As Object, Optional lunghezza As Integer = 0) As String
         If field Is System.DBNull.Value Then
-            Select Case field.GetType().Name.ToString().ToLower()
+            Select Case field.GetType().Name.ToLower()
                 Case "boolean", "int64", "int32", "int16"
                     Return "0"
                 Case "dbnull"
@@ -108,7 +108,6 @@ Module Funzioni
                     If Var Is Nothing Then
                         rVar = "NULL"
                     Else
-                        Var = Var
                         If Not IsDate(Var) Then
                             ' Se i campi sono vuoti mandiamo Null
                             rVar = "NULL"
@@ -207,7 +206,6 @@ Module Funzioni
                         Var = "0"
                     End If
                     rVar = Trim(Replace(CStr(Var), ".", Format(0, ".")))
-                    Dim DecimalDigits = True
                     ' Trasformo nel formato numerico corretto
                     rVar = Format(rVar, "#0.00")
                     ' Modifico il separatore dei decimali se diverso da quello di default
@@ -330,7 +328,6 @@ Module Funzioni
 
 
     Function ScriviLogESUL(ByVal esito As Int16, ByVal messaggio As String, ByVal intNumPra As Integer) As Integer
-        Dim logRow As String = Format(Now, "dd/MM/yyyy - HH:mm") & " -> " & messaggio & vbCrLf
         Dim sql As String = ""
         ' An esito of -1 adds one to F___ESTN, and any other esito resets it to 0. F___ESTN
         ' therefore counts consecutive -1 results, while F___ESOK always takes the latest esito.
@@ -348,7 +345,6 @@ Module Funzioni
     ''' (download instead of upload).
     ''' </summary>
     Function ScriviLogESDL(ByVal esito As Int16, ByVal messaggio As String, ByVal intNumPra As Integer) As Integer
-        Dim logRow As String = Format(Now, "dd/MM/yyyy - HH:mm") & " -> " & messaggio & vbCrLf
         Dim sql As String = ""
         If esito = -1 Then
             sql = "UPDATE CARVEI SET F___ESTN = F___ESTN + 1, F___ESOK = " & cp_ToStr("N", esito, 0) & " WHERE F_NUMPRA = " & intNumPra

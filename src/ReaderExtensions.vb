@@ -8,8 +8,7 @@ Module ReaderExtensions
     Public Function GetValue(Of T)(ByVal r As IDataReader, columnName As String, Optional defaultValue As T = Nothing) As T
         Dim ordinal = r.GetOrdinal(columnName)
         If r.IsDBNull(ordinal) Then Return defaultValue
-        Dim guid = r(columnName)
-        Return CType(guid, T)
+        Return CType(r(columnName), T)
     End Function
 
 End Module

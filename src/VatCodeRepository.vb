@@ -50,7 +50,6 @@ Public Class VatCodeRepository  'non necessita di interfaccia : ci lavoro in un'
                         codeMax = codeMax + 1
                     End Using
 
-                    Dim vPerc = vatValue
                     q = New StringBuilder()
                     q.AppendLine(String.Format("INSERT INTO CodiciIVA ({0} , {1}, {2}, {3})", VatCode.GetDatabaseFieldName(NameOf(VatCode.Id)), VatCode.GetDatabaseFieldName("VatCode"), VatCode.GetDatabaseFieldName(NameOf(VatCode.VatPerc)), VatCode.GetDatabaseFieldName(NameOf(VatCode.Description))))
                     q.AppendLine("VALUES(")

@@ -76,7 +76,6 @@ Public Class WincarRepository
                     If Var Is Nothing Then
                         retVar = "NULL"
                     Else
-                        Var = Var
                         If (IsDate(Var)) = False Then
                             retVar = "NULL"
                         Else
