@@ -51,19 +51,19 @@ Partial Friend Class Config
             If MessageBox.Show("Procedere con l'esportazione massiva dell'anagrafica clienti verso eService?", "wcDMSWincar", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then Exit Sub
 
 
-            Dim piva As Integer = Driver.ClientiSenzaPrivacy()
-            Dim TuttiClienti As Boolean = True
+            Dim numSenzaPrivacy As Integer = Driver.ClientiSenzaPrivacy()
+            Dim blnConsensoPrivacy As Boolean = True
 
-            If piva > 0 Then
-                If MessageBox.Show("Attenzione nell'archivio sono presenti " & piva.ToString & " clienti che non hanno il consenso alla privacy, vuoi inviare anche questi?", "wcDMSWincar", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
-                    TuttiClienti = False
+            If numSenzaPrivacy > 0 Then
+                If MessageBox.Show("Attenzione nell'archivio sono presenti " & numSenzaPrivacy.ToString & " clienti che non hanno il consenso alla privacy, vuoi inviare anche questi?", "wcDMSWincar", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+                    blnConsensoPrivacy = False
                 End If
             End If
 
             Me.Cursor = Cursors.WaitCursor
             Me.Enabled = False
 
-            Dim scambi As String = Driver.AllineamentoClienti(TuttiClienti)
+            Dim scambi As String = Driver.AllineamentoClienti(blnConsensoPrivacy)
 
             Me.Enabled = True
             Me.Cursor = Cursors.Default

@@ -701,10 +701,10 @@ Public Module FunzioniWS
                 cli.MobileNumber = GetFieldNull(.Item("F_CELLUL"), 200)
                 cli.eMail = GetFieldNull(.Item("F__EMAIL"), 200)
                 cli.BirthPlace = GetFieldNull(.Item("F_LUONAS"), 120)
-                Dim wtf As String = String.Empty
-                wtf = GetFieldNull(.Item("F_DATNAS"), 0)
-                If wtf.Trim <> "" Then
-                    cli.BirthDate = MyTryParseDate(wtf)
+                Dim dateText As String = String.Empty
+                dateText = GetFieldNull(.Item("F_DATNAS"), 0)
+                If dateText.Trim <> "" Then
+                    cli.BirthDate = MyTryParseDate(dateText)
                 End If
                 cli.FiscalCode = GetFieldNull(.Item("F_CODFIS"), 16)
                 cli.IsDeleted = False
@@ -913,10 +913,10 @@ Public Module FunzioniWS
             With v
                 .FuelLevelPerc = MyValInt(GetFieldNull(drPra.Item("F_FUEL"), 0))
                 .Km = MyValInt(GetFieldNull(drPra.Item("F_KIMVEI"), 0))
-                Dim wtf As String = String.Empty
-                wtf = GetFieldNull(drPra.Item("F_DASKVE"), 0)
-                If wtf.Trim <> "" Then
-                    .LastRevisionDate = MyTryParseDate(wtf)
+                Dim dateText As String = String.Empty
+                dateText = GetFieldNull(drPra.Item("F_DASKVE"), 0)
+                If dateText.Trim <> "" Then
+                    .LastRevisionDate = MyTryParseDate(dateText)
                 End If
                 .MakeCode = MyValInt(GetFieldNull(drPra.Item("F_CODMAR"), 0))
                 .MakeDes = GetFieldNull(drPra.Item("F_DESMAR"), 50)
@@ -935,9 +935,9 @@ Public Module FunzioniWS
                         .PaintType = DMS.PaintType.MicalizedDoubleLayer
                 End Select
                 .Plate = GetFieldNull(drPra.Item("F_TARGAV"), 20)
-                wtf = GetFieldNull(drPra.Item("F_DATIMM"), 0)
-                If wtf <> "" Then
-                    .RegistrationDate = MyTryParseDate(wtf)
+                dateText = GetFieldNull(drPra.Item("F_DATIMM"), 0)
+                If dateText <> "" Then
+                    .RegistrationDate = MyTryParseDate(dateText)
                 End If
                 .TypeCode = MyValInt(GetFieldNull(drPra.Item("F_CODVEI"), 0))
                 .VersionCode = MyValInt(GetFieldNull(drPra.Item("F_CODVER"), 0))
@@ -983,9 +983,9 @@ Public Module FunzioniWS
 
                     .NumeroFatturaWincar = MyValInt(GetFieldNull(drFatture.Rows.Item(0).Item("F_NUMFAT"), 0))
                     .AlfaFatturaWincar = GetFieldNull(drFatture.Rows.Item(0).Item("F_ALFFAT"), 0)
-                    Dim wtf As String = GetFieldNull(drFatture.Rows.Item(0).Item("F_DATFAT"), 0)
-                    If wtf.Trim <> "" Then
-                        .DataFatturaWincar = MyTryParseDate(wtf)
+                    Dim dateText As String = GetFieldNull(drFatture.Rows.Item(0).Item("F_DATFAT"), 0)
+                    If dateText.Trim <> "" Then
+                        .DataFatturaWincar = MyTryParseDate(dateText)
                     End If
                     ' The taxable total is the sum of the five buckets. For example, 100 + 50 + 0
                     ' + 0 + 0 gives 150.
