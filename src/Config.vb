@@ -43,7 +43,7 @@ Partial Friend Class Config
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInvCliCSV.Click
+    Private Sub btnInvCliCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInvCliCSV.Click
 
         Try
 
@@ -106,7 +106,7 @@ Partial Friend Class Config
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInvCli.Click
+    Private Sub btnInvCli_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInvCli.Click
 
 
         If MessageBox.Show("Procedere con la sincronizzazione dei clienti da wincar verso eService?", "wcDMSWincar", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then Exit Sub
